@@ -1,0 +1,56 @@
+Partial Class frmOptions
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents lblDatabase As Label
+    Friend WithEvents txtDatabasePath As TextBox
+    Friend WithEvents lblOutlines As Label
+    Friend WithEvents txtOutlinesPath As TextBox
+    Friend WithEvents lblBoards As Label
+    Friend WithEvents lblComponents As Label
+    Friend WithEvents txtBoardPath As TextBox
+    Friend WithEvents lblDecals As Label
+    Friend WithEvents txtDecalsPath As TextBox
+    Friend WithEvents lblAssymodels As Label
+    Friend WithEvents txtAssymodels As TextBox
+    Friend WithEvents lblAdminlocation As Label
+    Friend WithEvents txtAdminlocation As TextBox
+    Friend WithEvents btnAdminLocation As Button
+    Friend WithEvents txtComponentPath As TextBox
+    Friend WithEvents lblZeroHeight As Label
+    Friend WithEvents lblKeepIn As Label
+    Friend WithEvents lblTree As Label
+    Friend WithEvents cboTreeDisplay As ComboBox
+    Friend WithEvents cboZeroHeight As ComboBox
+    Friend WithEvents cboKeepouts As ComboBox
+    Friend WithEvents gpColour As GroupBox
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents ItemPanel1 As DevComponents.DotNetBar.ItemPanel
+    Friend WithEvents btnGeneral As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnIDFImport As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnIDFExport As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnPADSImport As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnSolidWorks As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnModels As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnFeatures As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnWarnings As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnLibrary As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnDatabase As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents PanelColour As Panel
+    Friend WithEvents lblCADFeature As Label
+    Friend WithEvents btnResetAll As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnReset As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnResetFolders As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnResetFeatures As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnSettings As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnLoadSettings As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btnSaveSettings As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents cboColourScheme As ComboBox
+    Friend WithEvents lblColorScheme As Label
+    Friend WithEvents cboHoleOwner As ComboBox
+    Friend WithEvents cboHoleType As ComboBox
+    Friend WithEvents lblHoleOwner As Label
+    Friend WithEvents lblHoleType As Label
+    Friend WithEvents gpHoleExport As GroupBox
+    Friend WithEvents gpGeneral As GroupBox
+    Friend WithEvents lblBlankFilename As Label
+End Class
