@@ -894,7 +894,7 @@ Partial Public Class frmOptions
     ''' Handles enabling / disabling properties when a checkbox is checked.
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub chkSaveProperties_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkSaveProperties_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSaveProperties.CheckedChanged
         PropertiesDisplay(chkSaveProperties.Checked)
     End Sub
 

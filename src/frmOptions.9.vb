@@ -15,7 +15,7 @@ Partial Public Class frmOptions
         For i As Integer = 0 To Instance.nFeatures - 1
             If (Instance.AppType = eAppType.Layout Or
                 Instance.AppType = eAppType.ModelWiz) And
-                Instance.Features(i).Name.Contains("prefix") Then Continue For
+                Instance.Features(i).Name.Contains("Prefix") Then Continue For
             Select Case Instance.Features(i).Name
                 Case "Preview Highlight"
                     newItem = lvColours.Items.Add(langStr(992)) 'Preview Highlight
@@ -281,7 +281,8 @@ Partial Public Class frmOptions
 
 #End Region
 
-    Private Sub txtComponentWarning_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtComponentWarning.KeyPress
+    Private Sub txtComponentWarning_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtComponentWarning.KeyPress,
+        txtAreaWarning.KeyPress, txtNoteWarning.KeyPress, txtOutlineWarning.KeyPress, txtPadWarning.KeyPress, txtTraceWarning.KeyPress
         ' Only printable ASCII other than digits is rejected. Space, control keys such as
         ' Backspace, characters above "~" and pasted text still get through.
         If (e.KeyChar >= "!" And e.KeyChar <= "/") Or
