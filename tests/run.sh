@@ -5,6 +5,8 @@ cd "$(dirname "$0")/.."
 dotnet build tests/cwOptions.Tests.vbproj -nologo -v q
 runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48" -name xunit.console.exe)
 export MONO_IOMAP=all
+# the tests write the registry and the user's folders: give them a home of their own
+export HOME=$(mktemp -d)
 xvfb=""; [ -n "${DISPLAY:-}" ] || xvfb="xvfb-run -a"
 set +e
 $xvfb mono "$runner" tests/bin/Debug/net48/cwOptions.Tests.dll -noshadow -parallel none "$@" | tee /tmp/cwOptions-tests.log

@@ -160,7 +160,7 @@ Namespace Global.cwOPTDEF
         ' Compare
         Public Property IgnoreFilteredCpts As Boolean = True
         ' Library
-        Public Property MatchNameBy As Integer = 0
+        Public Property MatchNameBy As Integer = Global.cwOptions.eMatchNameByType.eNamingPreferValue2
         Public Property FieldDelimiter As String = "_"
         Public Property ComponentLibrayIntegrity As Boolean = False
         Public Property ShowLibraryOffsets As Boolean = False

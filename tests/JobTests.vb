@@ -1,0 +1,31 @@
+Imports cwOPTDEF
+
+''' <summary>One test a job of the dialog, each through frmOptions as the example opens it.</summary>
+Public Class JobTests
+
+    <Fact>
+    Public Sub J1_OpensForTheInstalledEdition()
+        Using s As New JobSandbox(Sub(o) o.AppType = clsOptions.eAppType.IDF)
+            Dim f = s.Open()
+            Assert.False(f.btnModels.Visible)
+            Assert.True(f.btnGeneral.Visible)
+            Assert.Equal("General", f.btnGeneral.Text)
+            Assert.Equal(2, f.cboUnits.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J4_OkSavesEveryPageAndReopenShowsIt()
+        Using s As New JobSandbox()
+            Dim f = s.Open()
+            f.chkFixComponents.Checked = Not f.chkFixComponents.Checked
+            Dim fixComponents = f.chkFixComponents.Checked
+            f.btnOK.PerformClick()
+            Assert.True(f.IsDisposed)
+            Assert.Empty(Dialogs.Seen)
+            Assert.Equal(fixComponents, s.Saved().FixComponents)
+            Assert.Equal(fixComponents, s.Open().chkFixComponents.Checked)
+        End Using
+    End Sub
+
+End Class
