@@ -134,6 +134,7 @@ Partial Public Class frmOptions
             btnResources.Visible = False
             btnCompare.Visible = False
             btnProStep.Visible = False
+            btnThermal.Visible = False
             Me.pnlSQLInstructions.Visible = True
             ' This relies on index 9 being the database page. Reordering tabs in the designer
             ' would open the wrong page.

@@ -74,7 +74,8 @@ Public Module Dialogs
 
     ''' <summary>An answer that presses the dialog's button with this result.</summary>
     Public Function Press(ByVal result As DialogResult) As Action(Of Form)
-        Return Sub(f) Click(f, Function(b) b.DialogResult = result)
+        ' Mono's own MessageBox gives its buttons no DialogResult: those are known by their text
+        Return Sub(f) Click(f, Function(b) b.DialogResult = result OrElse b.Text.Replace("&", "") = result.ToString())
     End Function
 
     ''' <summary>Expects the next dialogs and presses these buttons on them.</summary>
@@ -82,10 +83,10 @@ Public Module Dialogs
         Expect(results.Select(Function(r) Press(r)).ToArray())
     End Sub
 
-    ''' <summary>An answer for a file dialog: types the file name and presses the accept button.</summary>
+    ''' <summary>An answer for a file dialog: types the file name into its editable box and presses the accept button.</summary>
     Public Function ChooseFile(ByVal fileName As String) As Action(Of Form)
         Return Sub(f)
-                   AllControls(f).OfType(Of ComboBox)().Last().Text = fileName
+                   AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
                    Click(f, Function(b) b Is f.AcceptButton)
                End Sub
     End Function
@@ -102,7 +103,9 @@ Public Module Dialogs
         Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not Handled.Contains(f))
         If top Is Nothing Then Return
         Handled.Add(top)
-        Seen.Add(String.Join(" ", AllControls(top).OfType(Of Label)().Select(Function(l) l.Text)))
+        ' Mono's MessageBox draws its text itself and keeps it in the field msgbox_text
+        Dim text = top.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Seen.Add(If(text IsNot Nothing, CStr(text.GetValue(top)), String.Join(" ", AllControls(top).OfType(Of Label)().Select(Function(l) l.Text))))
         If Pending.Count > 0 Then
             Pending.Dequeue()(top)
         Else

@@ -28,4 +28,17 @@ Public Class JobTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub J4_OkWithAnEmptyWarningBoxSavesNothingAndStaysOpen()
+        Using s As New JobSandbox()
+            Dim f = s.Open()
+            f.chkFixComponents.Checked = True
+            f.txtComponentWarning.Text = ""
+            f.btnOK.PerformClick()
+            Assert.False(f.IsDisposed)
+            Assert.False(s.Saved().FixComponents)
+            Assert.True(f.chkFixComponents.Checked) ' the edits stay on screen
+        End Using
+    End Sub
+
 End Class
