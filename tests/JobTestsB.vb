@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports cwOPTDEF
 Imports swCADFunc
 Imports cwLanguage.clsLanguage

@@ -1,6 +1,3 @@
-Imports Microsoft.Win32
-Imports System.IO
-Imports System.Xml
 Imports cwLanguage
 
 Namespace Global.swCADFunc
@@ -22,7 +19,7 @@ Namespace Global.swCADFunc
 
         ''' <summary>The value <paramref name="name"/> of the add-in's registry key, or "" when there is none.</summary>
         Public Function GetRegistryKey(ByVal name As String) As String
-            Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(RegistryPath)
+            Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(RegistryPath)
                 If key Is Nothing Then Return ""
                 Return CStr(key.GetValue(name, ""))
             End Using
@@ -30,14 +27,14 @@ Namespace Global.swCADFunc
 
         ''' <summary>Writes the value <paramref name="name"/> of the add-in's registry key.</summary>
         Public Sub SetRegistryKey(ByVal name As String, ByVal value As String)
-            Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(RegistryPath)
+            Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(RegistryPath)
                 key.SetValue(name, value)
             End Using
         End Sub
 
         ''' <summary>Opens topic <paramref name="topicId"/> of the help file that lies beside this assembly.</summary>
         Public Sub ShowCWHelp(ByVal owner As Control, ByVal topicId As Integer)
-            Dim helpFile As String = Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location), HelpFileName)
+            Dim helpFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location), HelpFileName)
             Help.ShowHelp(owner, helpFile, HelpNavigator.TopicId, topicId.ToString())
         End Sub
 
@@ -48,7 +45,7 @@ Namespace Global.swCADFunc
         ''' </summary>
         Public Function IsBrowsedFileValid(ByVal BrowsedFile As String, ByVal DefaultFile As String, ByVal ShowMessage As Boolean) As Boolean
             Try
-                Dim doc As New XmlDocument
+                Dim doc As New Xml.XmlDocument
                 doc.Load(BrowsedFile)
                 If doc.DocumentElement.Name = "Options" Then Return True
             Catch ex As Exception
