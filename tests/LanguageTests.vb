@@ -31,7 +31,7 @@ Public Class LanguageTests
 
     <Fact>
     Public Sub EveryIdUsedInSrcHasEnglishText()
-        Dim src As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "src")
+        Dim src As String = Path.Combine(Path.GetDirectoryName(GetType(LanguageTests).Assembly.Location), "..", "..", "..", "..", "src")
         Dim ids = Directory.GetFiles(src, "*.vb", SearchOption.AllDirectories).
             SelectMany(Function(f) Text.RegularExpressions.Regex.Matches(File.ReadAllText(f), "langStr\((\d+)").Cast(Of Text.RegularExpressions.Match)()).
             Select(Function(m) CInt(m.Groups(1).Value)).Distinct().ToList()

@@ -7,11 +7,12 @@ runner=$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9
 export MONO_IOMAP=all
 # the tests write the registry and the user's folders: give them a home of their own
 export HOME=$(mktemp -d)
+log=$HOME/tests.log
 xvfb=""; [ -n "${DISPLAY:-}" ] || xvfb="xvfb-run -a"
 set +e
-$xvfb mono "$runner" tests/bin/Debug/net48/cwOptions.Tests.dll -noshadow -parallel none "$@" | tee /tmp/cwOptions-tests.log
+timeout 1200 $xvfb mono "$runner" tests/bin/Debug/net48/cwOptions.Tests.dll -noshadow -noappdomain -parallel none "$@" | tee "$log"
 rc=${PIPESTATUS[0]}
 set -e
-grep -oE "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" /tmp/cwOptions-tests.log | tail -1 |
+grep -oE "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" "$log" | tail -1 |
   awk -F'[:,] *' '{print $2-$4-$6 " passed, " $4+$6 " failed"}'
 exit $rc
