@@ -492,7 +492,7 @@ Partial Public Class frmOptions
                 If LoadOK = False Then
 
                     'copy options file to temp location in order to modify file (without affecting original)
-                    tempPath = tempPath & fd.FileName.Substring(fd.FileName.LastIndexOf("\") + 1)
+                    tempPath = tempPath & Path.GetFileName(fd.FileName)
                     ' The conversion rewrites the file, so it works on a copy. For example,
                     ' "D:\cfg\old.xml" is copied to the temp folder as "old.xml", overwriting any
                     ' earlier copy of that name.

@@ -143,15 +143,14 @@ Public Class JobTestsA
             clsLocalOptions.Instance.CopyLocalToHybridOptions(o)
             o.SaveHybridObject(o, file)
             If find <> "" Then IO.File.WriteAllText(file, IO.File.ReadAllText(file).Replace(find, replace))
-            ' an older or unreadable file is copied to the temp folder & its whole name (the code looks for "\")
-            Directory.CreateDirectory(Path.GetTempPath() & s.Dir)
             Dialogs.Expect(Dialogs.ChooseFile(file))
             If otherFolders Then Dialogs.Expect(Sub(d) Dialogs.Click(d, Function(b) b.Name = "btnKeepLocal"))
             Choose(f.btnSettings, f.btnLoadSettings)
-            Directory.Delete(Path.GetTempPath() & s.Dir, True)
             Assert.Equal(loads, f.chkFixComponents.Checked)
             Assert.Equal(folder, f.txtDatabasePath.Tag)
             Assert.Equal(loads, Dialogs.Seen.Last() <> langStr(2102))
+            f.btnCancel.PerformClick() ' goes back to the options file the dialog was opened on
+            Assert.Equal(s.Saved().FixComponents, clsOptions.Instance.FixComponents)
         End Using
     End Sub
 

@@ -298,8 +298,9 @@ Namespace Global.cwOPTDEF
 #Region "Load, save and copy"
         ''' <summary>
         ''' Reads the options from <paramref name="FileName"/>; False when it can't be read. With no
-        ''' file, rereads the file last loaded or saved, and when there is none (or it can't be read)
-        ''' goes back to the values kept by Copy.
+        ''' file, rereads the options file last loaded or saved, and when there is none (or it can't be
+        ''' read) goes back to the values kept by Copy. A settings file (it holds LocalOptions, see
+        ''' SaveHybridObject) gives its options but does not become the file that is reread.
         ''' </summary>
         Public Function Load(Optional ByVal FileName As String = "") As Boolean
             If FileName = "" Then
@@ -308,7 +309,7 @@ Namespace Global.cwOPTDEF
                 Return False
             End If
             If Not ReadFile(Me, FileName, False) Then Return False
-            _lastFile = FileName
+            If OpenDocument(FileName, "Options")("LocalOptions") Is Nothing Then _lastFile = FileName
             Return True
         End Function
 
