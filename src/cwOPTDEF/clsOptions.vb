@@ -308,8 +308,9 @@ Namespace Global.cwOPTDEF
                 If _copy IsNot Nothing Then CopySrcObjectToDest(_copy, Me)
                 Return False
             End If
-            If Not ReadFile(Me, FileName, False) Then Return False
-            If OpenDocument(FileName, "Options")("LocalOptions") Is Nothing Then _lastFile = FileName
+            Dim root As Xml.XmlElement = OpenDocument(FileName, "Options")
+            If Not ReadOptions(Me, root, False) Then Return False
+            If root("LocalOptions") Is Nothing Then _lastFile = FileName
             Return True
         End Function
 
@@ -355,7 +356,7 @@ Namespace Global.cwOPTDEF
         ''' "gt" component types), can't be read.
         ''' </summary>
         Public Function LoadHybridObject(ByVal obj As clsOptions, ByVal FileName As String) As Boolean
-            Return ReadFile(obj, FileName, True)
+            Return ReadOptions(obj, OpenDocument(FileName, "Options"), True)
         End Function
 
         Private Shared Sub WriteFile(ByVal obj As clsOptions, ByVal FileName As String, ByVal withLocal As Boolean)
@@ -371,8 +372,7 @@ Namespace Global.cwOPTDEF
             SaveDocument(doc, FileName)
         End Sub
 
-        Private Shared Function ReadFile(ByVal obj As clsOptions, ByVal FileName As String, ByVal withLocal As Boolean) As Boolean
-            Dim root As Xml.XmlElement = OpenDocument(FileName, "Options")
+        Private Shared Function ReadOptions(ByVal obj As clsOptions, ByVal root As Xml.XmlElement, ByVal withLocal As Boolean) As Boolean
             If root Is Nothing Then Return False
             Dim ok As Boolean = ReadObject(root, obj)
             If root("Features") IsNot Nothing Then
