@@ -417,9 +417,8 @@ Partial Public Class frmOptions
          For i = 0 To clbSystems.Items.Count - 1
             objElement = clbSystems.Items(i)
             ' Each item adds "|text,state", with the CheckState written as its number (0
-            ' unchecked, 1 checked, 2 indeterminate). When two items have the same text, IndexOf
-            ' finds the first match, so every duplicate is saved with that first item's state.
-            sTemp = sTemp & "|" & objElement.ToString & "," & clbSystems.GetItemCheckState(clbSystems.Items.IndexOf(objElement))
+            ' unchecked, 1 checked, 2 indeterminate).
+            sTemp = sTemp & "|" & objElement.ToString & "," & clbSystems.GetItemCheckState(i)
          Next
          ' Mid from position 2 drops the leading "|". Items "A" checked and "B" unchecked give
          ' "A,1|B,0", and an empty list gives an empty string.

@@ -317,9 +317,9 @@ Partial Public Class frmOptions
 
             ' Check whether the email address are in valid format or not.
             If chkEmailBased.Checked And chkUseEDMD.Checked Then
-                Dim receivers() As String = Split(txtReceiverEmail.Text, ";")
+                Dim receivers() As String = Split(txtReceiverEmail.Text.Trim().TrimEnd(";"c), ";")
                 For Each mailAdd As String In receivers
-                    If Regex.IsMatch(mailAdd, EmailAddressPattern) = False Then
+                    If Regex.IsMatch(mailAdd.Trim(), EmailAddressPattern) = False Then
                         MessageBoxEx.Show(langStr(1388), AppName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Return False
                     End If
@@ -349,7 +349,7 @@ Partial Public Class frmOptions
             Return True
 
         Catch ex As Exception
-            ' An exception here is swallowed; callers only see False and exit without a message.
+            MessageBoxEx.Show(langStr(395, ex.ToString), ShortAppName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
 
@@ -536,6 +536,7 @@ Partial Public Class frmOptions
 
         Catch ex As Exception
             'file failure
+            MessageBox.Show(langStr(2102), AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 

@@ -110,10 +110,9 @@ Partial Public Class frmOptions
             fDiag.Title = langStr(401)
             fDiag.Filter = "Part templates (*.prtdot)|*.prtdot"
         End If
-        ' Cancel returns an empty string. The browse buttons assign this result straight to their
-        ' box, so cancelling empties the box.
+        ' Cancel returns the template already in the box, which the browse buttons assign back.
         If fDiag.ShowDialog() = DialogResult.Cancel Then
-            Return ""
+            Return If(Assem, txtAssemblyTemplate.Text, txtPartTemplate.Text)
         Else
             Return fDiag.FileName
         End If
@@ -123,10 +122,10 @@ Partial Public Class frmOptions
         Dim fDiag As OpenFileDialog
         fDiag = New OpenFileDialog()
         fDiag.Title = langStr(24, ShortAppName)
-        ' The filter limits the choice to .cwf files. Cancel returns an empty string.
+        ' The filter limits the choice to .cwf files. Cancel returns the file already in the box.
         fDiag.Filter = ShortAppName & " filter file (*.cwf)|*.cwf"
         If fDiag.ShowDialog() = DialogResult.Cancel Then
-            Return ""
+            Return txtFiltersFileLocation.Text
         Else
             Return fDiag.FileName
         End If
