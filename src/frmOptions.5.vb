@@ -194,7 +194,7 @@ Partial Public Class frmOptions
                 Case 1
                     cboUnits.SelectedIndex = 1
                 Case 2
-                    cboUnits.SelectedIndex = 2
+                    cboUnits.SelectedIndex = Math.Min(2, cboUnits.Items.Count - 1)
                 Case Else
                     cboUnits.SelectedIndex = 0
             End Select

@@ -485,10 +485,10 @@ Partial Public Class frmOptions
                 LoadOK = clsOptions.Instance.LoadHybridObject(OptionObj, fd.FileName)
 
                 'copy what was loaded into the options from the hybrid to main object
-                CopyFromHybridObject(OptionObj)
+                If LoadOK Then CopyFromHybridObject(OptionObj)
 
-                ' CopyFromHybridObject has already run at this point. The older-format load below
-                ' then loads the temp copy into the main options object directly.
+                ' A hybrid load that failed leaves the options as they were. The older-format load
+                ' below then loads the temp copy into the main options object directly.
                 If LoadOK = False Then
 
                     'copy options file to temp location in order to modify file (without affecting original)
@@ -549,9 +549,9 @@ Partial Public Class frmOptions
     ''' <returns>Boolean</returns>
     ''' <remarks></remarks>
     Private Function CheckAndConvertOlderVersionFile(ByVal FileName As String) As Boolean
-        ' Returns True only when at least one value was changed and the file was saved. A file
-        ' with nothing to convert, or one that fails to load, parse or save, returns False, and
-        ' the caller then shows the load failure message.
+        ' Returns True when the file was converted and saved, or had nothing to convert. One that
+        ' fails to load, parse or save returns False, and the caller then shows the load failure
+        ' message.
         Dim XmlDoc = New XmlDocument
         Dim xmlNodeList As XmlNodeList
         Dim xmlNode As XmlNode
@@ -588,7 +588,7 @@ Partial Public Class frmOptions
             Return False
         End Try
 
-        Return False
+        Return True
     End Function
 
     ''' <summary>

@@ -13,6 +13,7 @@ Partial Public Class frmOptions
         Dim rVal, gVal, bVal, tVal As Integer
         lvColours.Items.Clear()
         For i As Integer = 0 To Instance.nFeatures - 1
+            newItem = Nothing
             If (Instance.AppType = eAppType.Layout Or
                 Instance.AppType = eAppType.ModelWiz) And
                 Instance.Features(i).Name.Contains("Prefix") Then Continue For

@@ -5,12 +5,17 @@ Public Class JobTests
 
     <Fact>
     Public Sub J1_OpensForTheInstalledEdition()
-        Using s As New JobSandbox(Sub(o) o.AppType = clsOptions.eAppType.IDF)
+        Using s As New JobSandbox(Sub(o)
+                                      o.AppType = clsOptions.eAppType.IDF
+                                      o.DisplayUnits = 2 ' more than the two units the page offers
+                                      o.MoveComponents = True
+                                  End Sub)
             Dim f = s.Open()
             Assert.False(f.btnModels.Visible)
             Assert.True(f.btnGeneral.Visible)
             Assert.Equal("General", f.btnGeneral.Text)
             Assert.Equal(2, f.cboUnits.Items.Count)
+            Assert.True(f.chkMoveHoles.Checked) ' the general settings after the units still load
         End Using
     End Sub
 

@@ -134,9 +134,10 @@ Public Class JobTestsA
     <InlineData("", "", False, True)>
     <InlineData("<DatabasePath>", "<DatabasePath>x", True, True)>
     <InlineData("<ComponentType>ct", "<ComponentType>gt", False, True)>
+    <InlineData("<ReverseMouseWheelZoom>False", "<ReverseMouseWheelZoom>maybe", False, True)>
     <InlineData("<FixComponents>True", "<FixComponents>maybe", False, False)>
     Public Sub J11_LoadSettings(ByVal find As String, ByVal replace As String, ByVal otherFolders As Boolean, ByVal loads As Boolean)
-        Using s As New JobSandbox()
+        Using s As New JobSandbox(Sub(o) o.AddOnExport = True)
             Dim f = s.Open()
             Dim file = Path.Combine(s.Dir, "settings.xml"), folder = f.txtDatabasePath.Tag
             Dim o As New clsOptions With {.FixComponents = True}
@@ -149,6 +150,7 @@ Public Class JobTestsA
             Assert.Equal(loads, f.chkFixComponents.Checked)
             Assert.Equal(folder, f.txtDatabasePath.Tag)
             Assert.Equal(loads, Dialogs.Seen.Last() <> langStr(2102))
+            Assert.Equal(Not loads, clsOptions.Instance.AddOnExport) ' a failed load leaves the options as they were
             f.btnCancel.PerformClick() ' goes back to the options file the dialog was opened on
             Assert.Equal(s.Saved().FixComponents, clsOptions.Instance.FixComponents)
         End Using

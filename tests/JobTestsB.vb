@@ -74,9 +74,11 @@ Public Class JobTestsB
 
     <Fact>
     Public Sub J14_FeatureColoursTransparencyAndNameAreSaved()
-        Using s As New JobSandbox()
+        Using s As New JobSandbox(Sub(o) o.Features.Add(New clsFeature With {.Name = "not listed"}))
             Dim f = s.Open()
             Page(f, "btnFeatures")
+            Dim last = f.lvColours.Items(f.lvColours.Items.Count - 1)
+            Assert.Equal("Soldermask Keep-Out Area", clsOptions.Instance.Features(CInt(last.Tag)).Name)
             Dim item = f.lvColours.Items.Cast(Of ListViewItem)().First(Function(i) clsOptions.Instance.Features(CInt(i.Tag)).Name = "Trace")
             Dim id = CInt(item.Tag)
             item.Selected = True

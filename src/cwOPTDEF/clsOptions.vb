@@ -297,7 +297,8 @@ Namespace Global.cwOPTDEF
 
 #Region "Load, save and copy"
         ''' <summary>
-        ''' Reads the options from <paramref name="FileName"/>; False when it can't be read. With no
+        ''' Reads the options from <paramref name="FileName"/>; False, with the options left as they
+        ''' were, when it or any value in it can't be read. With no
         ''' file, rereads the options file last loaded or saved, and when there is none (or it can't be
         ''' read) goes back to the values kept by Copy. A settings file (it holds LocalOptions, see
         ''' SaveHybridObject) gives its options but does not become the file that is reread.
@@ -308,8 +309,10 @@ Namespace Global.cwOPTDEF
                 If _copy IsNot Nothing Then CopySrcObjectToDest(_copy, Me)
                 Return False
             End If
-            Dim root As Xml.XmlElement = OpenDocument(FileName, "Options")
-            If Not ReadOptions(Me, root, False) Then Return False
+            Dim root As Xml.XmlElement = OpenDocument(FileName, "Options"), read As New clsOptions
+            CopySrcObjectToDest(Me, read)
+            If Not ReadOptions(read, root, False) Then Return False
+            CopySrcObjectToDest(read, Me)
             If root("LocalOptions") Is Nothing Then _lastFile = FileName
             Return True
         End Function
