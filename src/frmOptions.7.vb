@@ -492,10 +492,9 @@ Partial Public Class frmOptions
                 If LoadOK = False Then
 
                     'copy options file to temp location in order to modify file (without affecting original)
-                    tempPath = tempPath & Path.GetFileName(fd.FileName)
-                    ' The conversion rewrites the file, so it works on a copy. For example,
-                    ' "D:\cfg\old.xml" is copied to the temp folder as "old.xml", overwriting any
-                    ' earlier copy of that name.
+                    tempPath = Path.GetTempFileName()
+                    ' The conversion rewrites the file, so it works on a copy in a new temp file,
+                    ' never on the chosen file itself, even when that lies in the temp folder.
                     File.Copy(fd.FileName, tempPath, True)
 
                     'if the option file from a version 4.2 or below, update any <ComponentType> from "gt" to "ct"

@@ -139,11 +139,13 @@ Public Class JobTestsA
     Public Sub J11_LoadSettings(ByVal find As String, ByVal replace As String, ByVal otherFolders As Boolean, ByVal loads As Boolean)
         Using s As New JobSandbox(Sub(o) o.AddOnExport = True)
             Dim f = s.Open()
-            Dim file = Path.Combine(s.Dir, "settings.xml"), folder = f.txtDatabasePath.Tag
+            ' the file lies in the temp folder, where an older file's conversion makes its copy
+            Dim file = Path.Combine(Path.GetTempPath(), Path.GetFileName(s.Dir) & ".xml"), folder = f.txtDatabasePath.Tag
             Dim o As New clsOptions With {.FixComponents = True}
             clsLocalOptions.Instance.CopyLocalToHybridOptions(o)
             o.SaveHybridObject(o, file)
             If find <> "" Then IO.File.WriteAllText(file, IO.File.ReadAllText(file).Replace(find, replace))
+            Dim content = IO.File.ReadAllText(file)
             Dialogs.Expect(Dialogs.ChooseFile(file))
             If otherFolders Then Dialogs.Expect(Sub(d) Dialogs.Click(d, Function(b) b.Name = "btnKeepLocal"))
             Choose(f.btnSettings, f.btnLoadSettings)
@@ -153,6 +155,8 @@ Public Class JobTestsA
             Assert.Equal(Not loads, clsOptions.Instance.AddOnExport) ' a failed load leaves the options as they were
             f.btnCancel.PerformClick() ' goes back to the options file the dialog was opened on
             Assert.Equal(s.Saved().FixComponents, clsOptions.Instance.FixComponents)
+            Assert.Equal(content, IO.File.ReadAllText(file)) ' the chosen file is never changed
+            IO.File.Delete(file)
         End Using
     End Sub
 
