@@ -446,7 +446,6 @@ Partial Public Class frmOptions
         Dim beforeOptionsLoad7 As String = clsOptions.Instance.PDMLocalFolder
 
         Dim tempPath As String
-        tempPath = Path.GetTempPath()
 
         Try
             fd = New OpenFileDialog()
