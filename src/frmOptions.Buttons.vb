@@ -116,7 +116,7 @@ Partial Public Class frmOptions
     End Sub
 
     Private Sub btnModels_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnModels.Click
-        TabControl.SelectedTabIndex = 5
+        TabControl.SelectedTabIndex = eSupportSelected.Models
         HelpID = 835
     End Sub
 
@@ -174,13 +174,11 @@ Partial Public Class frmOptions
 
     Private Sub frmOptions_HelpButtonClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
         ' The F1 key and the caption help button both show the topic of the current page.
-        Dim swCADFuncObj = clsSWFunc.Instance()
-        swCADFuncObj.ShowCWHelp(Me, HelpID)
+        clsSWFunc.Instance.ShowCWHelp(Me, HelpID)
     End Sub
 
     Private Sub frmOptions_HelpRequested(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
-        Dim swCADFuncObj = clsSWFunc.Instance()
-        swCADFuncObj.ShowCWHelp(Me, HelpID)
+        clsSWFunc.Instance.ShowCWHelp(Me, HelpID)
     End Sub
 
     ''' <summary>
@@ -193,7 +191,6 @@ Partial Public Class frmOptions
 
         Dim DefaultFile As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\CircuitWorks\ecadoptAdmin.xml"
         Dim Status As Boolean = False
-        Dim SWFuncObj As clsSWFunc = Nothing
 
         ' Check if the file selected is valid. 
         If File.Exists(BrowsedFile) = False Then Return False
@@ -204,9 +201,8 @@ Partial Public Class frmOptions
             ' Update the Admin user status based on the file selected. 
             clsOptions.Instance.SetAsAdminUser(True)
         Else
-            SWFuncObj = clsSWFunc.Instance
             ' is there admin file.
-            Status = SWFuncObj.IsBrowsedFileValid(BrowsedFile, DefaultFile, True)
+            Status = clsSWFunc.Instance.IsBrowsedFileValid(BrowsedFile, DefaultFile, True)
 
             If Status = True Then
                 ' The browsed file is copied over the default admin file only when an options
@@ -224,9 +220,8 @@ Partial Public Class frmOptions
             If (clsOptions.HasInstance) Then
                 txtAdminlocation.Text = BrowsedFile
                 ToolTip1.SetToolTip(txtAdminlocation, BrowsedFile)
-                Dim SwObj As clsSWFunc = clsSWFunc.Instance
                 ' The registry entry is the path that OK reads back when an admin user saves.
-                SwObj.SetRegistryKey("AdminFileName", BrowsedFile)
+                clsSWFunc.Instance.SetRegistryKey("AdminFileName", BrowsedFile)
                 ' Enable or Disable the appropriate Options page if the Admin Status Changes. 
                 EnableControls(clsOptions.Instance.IsAdminUser)
                 ' Controls are enabled or disabled first, so LoadFormData fills the pages in their
@@ -390,10 +385,9 @@ Partial Public Class frmOptions
             ' Update the adminFileName value in registry to the original admin file.
             defaultXML = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\CircuitWorks\ecadoptAdmin.xml"
             ' Update the registry value again with new path.
-            Dim objSw As clsSWFunc = clsSWFunc.Instance
             ' A reset points the registry back at the default admin file, so a later OK by an
             ' admin writes there.
-            objSw.SetRegistryKey("AdminFileName", defaultXML)
+            clsSWFunc.Instance.SetRegistryKey("AdminFileName", defaultXML)
 
             ' Reload the form !
             LoadFormData()
@@ -436,14 +430,14 @@ Partial Public Class frmOptions
         Dim OptionObj As New clsOptions
         ' These are snapshots of the library and filter locations taken before the file is read.
         ' They are put back further down when the user chooses to keep the current locations.
-        Dim beforeOptionsLoad As String = clsLocalOptions.Instance.DatabasePath
-        Dim beforeOptionsLoad1 As String = clsLocalOptions.Instance.ComponentPath
-        Dim beforeOptionsLoad2 As String = clsLocalOptions.Instance.BoardPath
-        Dim beforeOptionsLoad3 As String = clsLocalOptions.Instance.OutlinePath
-        Dim beforeOptionsLoad4 As String = clsLocalOptions.Instance.DecalsPath
-        Dim beforeOptionsLoad5 As String = clsLocalOptions.Instance.AssyModelsPath
-        Dim beforeOptionsLoad6 As String = clsLocalOptions.Instance.FiltersPath
-        Dim beforeOptionsLoad7 As String = clsOptions.Instance.PDMLocalFolder
+        Dim beforeDatabasePath As String = clsLocalOptions.Instance.DatabasePath
+        Dim beforeComponentPath As String = clsLocalOptions.Instance.ComponentPath
+        Dim beforeBoardPath As String = clsLocalOptions.Instance.BoardPath
+        Dim beforeOutlinePath As String = clsLocalOptions.Instance.OutlinePath
+        Dim beforeDecalsPath As String = clsLocalOptions.Instance.DecalsPath
+        Dim beforeAssyModelsPath As String = clsLocalOptions.Instance.AssyModelsPath
+        Dim beforeFiltersPath As String = clsLocalOptions.Instance.FiltersPath
+        Dim beforePDMLocalFolder As String = clsOptions.Instance.PDMLocalFolder
 
         Dim tempPath As String
 
@@ -516,14 +510,14 @@ Partial Public Class frmOptions
                 ' The loaded file has already overwritten these paths. Restoring the snapshots
                 ' keeps this machine's locations and takes everything else from the file.
                 If changeOpt = eChangeOptions.eUpdateLibraryLocation Then
-                    clsLocalOptions.Instance.DatabasePath = beforeOptionsLoad
-                    clsLocalOptions.Instance.ComponentPath = beforeOptionsLoad1
-                    clsLocalOptions.Instance.BoardPath = beforeOptionsLoad2
-                    clsLocalOptions.Instance.OutlinePath = beforeOptionsLoad3
-                    clsLocalOptions.Instance.DecalsPath = beforeOptionsLoad4
-                    clsOptions.Instance.PDMLocalFolder = beforeOptionsLoad7
-                    clsLocalOptions.Instance.AssyModelsPath = beforeOptionsLoad5
-                    clsLocalOptions.Instance.FiltersPath = beforeOptionsLoad6
+                    clsLocalOptions.Instance.DatabasePath = beforeDatabasePath
+                    clsLocalOptions.Instance.ComponentPath = beforeComponentPath
+                    clsLocalOptions.Instance.BoardPath = beforeBoardPath
+                    clsLocalOptions.Instance.OutlinePath = beforeOutlinePath
+                    clsLocalOptions.Instance.DecalsPath = beforeDecalsPath
+                    clsOptions.Instance.PDMLocalFolder = beforePDMLocalFolder
+                    clsLocalOptions.Instance.AssyModelsPath = beforeAssyModelsPath
+                    clsLocalOptions.Instance.FiltersPath = beforeFiltersPath
                 End If
 
                 LoadFormData()
@@ -693,10 +687,9 @@ Partial Public Class frmOptions
             fd.AddExtension = True
 
             If fd.ShowDialog() = DialogResult.OK Then
-                Dim saveFile As String = fd.FileName
                 ' The saved file combines shared and local options, and is read back through
                 ' LoadHybridObject when loaded.
-                clsOptions.Instance.SaveHybridObject(OptionObj, saveFile)
+                clsOptions.Instance.SaveHybridObject(OptionObj, fd.FileName)
             Else
                 Exit Sub
             End If

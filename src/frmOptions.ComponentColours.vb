@@ -192,13 +192,13 @@ Partial Public Class frmOptions
             pbModelColour.BackColor = Color.FromArgb(rVal, gVal, bVal)
             ' Setting Value raises ValueChanged, which writes the same Tval back once the form is
             ' visible.
-            tbMTransparency.Value = CInt(tVal)
+            tbMTransparency.Value = tVal
             rVal = Instance.Features(CurrentFeatureID).PreviewColour.Rval
             gVal = Instance.Features(CurrentFeatureID).PreviewColour.Gval
             bVal = Instance.Features(CurrentFeatureID).PreviewColour.Bval
             tVal = Instance.Features(CurrentFeatureID).PreviewColour.Tval
             pbPreviewColour.BackColor = Color.FromArgb(rVal, gVal, bVal)
-            tbPTransparency.Value = CInt(tVal)
+            tbPTransparency.Value = tVal
             ' An empty CAD name means the feature has no model colour to edit.
             If Instance.Features(CurrentFeatureID).CADFeatureName.Length = 0 Then
                 gpModel.Enabled = False

@@ -31,8 +31,6 @@ Partial Public Class frmOptions
         cwOPTDEF.clsOptions.Instance.Copy()
         ' The language must be set before TranslateForm runs so that every langStr lookup uses it.
         cwLanguage.clsLanguage.CurrentLanguage = cwOPTDEF.clsOptions.Instance.CurrentLanguage
-        Dim [Type] As cwOPTDEF.clsOptions.eAppType
-
         CADSystemName = cwOPTDEF.clsOptions.Instance.CADSystemName
 
         If DatabaseTabOnly = False Then
@@ -41,8 +39,7 @@ Partial Public Class frmOptions
             AppName = cwOPTDEF.clsOptions.Instance.AppName
             ShortAppName = cwOPTDEF.clsOptions.Instance.ShortAppName
 
-            [Type] = cwOPTDEF.clsOptions.Instance.AppType
-            Select Case [Type]
+            Select Case cwOPTDEF.clsOptions.Instance.AppType
                 Case cwOPTDEF.clsOptions.eAppType.IDF
                     btnIDFExport.Visible = False
                     btnSolidWorks.Visible = False
@@ -148,9 +145,7 @@ Partial Public Class frmOptions
         AddHandler DevComponents.DotNetBar.LocalizationKeys.LocalizeString, AddressOf Me.LocalizeString
 
         ' need to see if any items on left bar need wider panel
-        Dim TextSize As Size = TextRenderer.MeasureText(btnSolidWorks.Text, Me.Font)
-        Dim TextWidth As Integer
-        TextWidth = TextSize.Width
+        Dim TextWidth As Integer = TextRenderer.MeasureText(btnSolidWorks.Text, Me.Font).Width
         PanelLeft.Width = 61 + TextWidth
         ' also need to make sure form is wide enough not to clip right hand columns
         If My.Settings.frmWidth > 667 Then
@@ -240,10 +235,8 @@ Partial Public Class frmOptions
     Private Function GetSWMinorVersion() As String
         ' This default is returned when the minor part is above 5, since no branch below matches.
         Dim SWMinorVersion As String = " Beta 1"
-        Dim assy As System.Reflection.Assembly
-        assy = System.Reflection.Assembly.GetCallingAssembly()
         Dim fv As System.Diagnostics.FileVersionInfo = _
-          System.Diagnostics.FileVersionInfo.GetVersionInfo(assy.Location)
+          System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetCallingAssembly().Location)
         ' Minor part 0 with a private part below 5000 is treated as pre-release, labelled in steps
         ' of 1000. For example, 2500 gives " Beta 2" and 4200 gives " Pre Release 1".
         If fv.FileMinorPart = 0 And fv.FilePrivatePart < 5000 Then

@@ -17,39 +17,39 @@ Partial Public Class frmOptions
                 ' UseNewIcons picks the I_CWOrientation*_20 resource set over the Orientation_*
                 ' set. Both sets must contain all six images.
                 If UseNewIcons Then
-                    pbOrientation.Image = CType(rm.GetObject("I_CWOrientation1_20"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("I_CWOrientation1_20")
                 Else
-                    pbOrientation.Image = CType(rm.GetObject("Orientation_1"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("Orientation_1")
                 End If
             Case 1
                 If UseNewIcons Then
-                    pbOrientation.Image = CType(rm.GetObject("I_CWOrientation2_20"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("I_CWOrientation2_20")
                 Else
-                    pbOrientation.Image = CType(rm.GetObject("Orientation_2"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("Orientation_2")
                 End If
             Case 2
                 If UseNewIcons Then
-                    pbOrientation.Image = CType(rm.GetObject("I_CWOrientation3_20"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("I_CWOrientation3_20")
                 Else
-                    pbOrientation.Image = CType(rm.GetObject("Orientation_3"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("Orientation_3")
                 End If
             Case 3
                 If UseNewIcons Then
-                    pbOrientation.Image = CType(rm.GetObject("I_CWOrientation4_20"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("I_CWOrientation4_20")
                 Else
-                    pbOrientation.Image = CType(rm.GetObject("Orientation_4"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("Orientation_4")
                 End If
             Case 4
                 If UseNewIcons Then
-                    pbOrientation.Image = CType(rm.GetObject("I_CWOrientation5_20"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("I_CWOrientation5_20")
                 Else
-                    pbOrientation.Image = CType(rm.GetObject("Orientation_5"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("Orientation_5")
                 End If
             Case 5
                 If UseNewIcons Then
-                    pbOrientation.Image = CType(rm.GetObject("I_CWOrientation6_20"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("I_CWOrientation6_20")
                 Else
-                    pbOrientation.Image = CType(rm.GetObject("Orientation_6"), Bitmap)
+                    pbOrientation.Image = rm.GetObject("Orientation_6")
                 End If
         End Select
     End Sub
@@ -133,7 +133,6 @@ Partial Public Class frmOptions
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles btnAdd.Click
-        Dim oScheme As New cwOPTDEF.clsScheme
         Dim newScheme As cwOPTDEF.clsScheme
 
         Dim s As String
@@ -604,29 +603,16 @@ Partial Public Class frmOptions
 
     Private Sub txtAdminlocation_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles txtAdminlocation.LostFocus
-        Dim nStart As Integer
-        Dim sDirPath As String
-        Dim nLength As Integer
-
         Dim AdminPath As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\CircuitWorks\ecadoptAdmin.xml"
-        nStart = txtAdminlocation.Text.LastIndexOf("\")
-        If nStart <> -1 Then
-            sDirPath = txtAdminlocation.Text.Substring(0, nStart + 1)
-            nLength = txtAdminlocation.Text.Length - sDirPath.Length
-            sDirPath = txtAdminlocation.Text.Substring(nStart + 1, nLength)
-        End If
-
         ' A file path that exists is applied at once through UpdateAdminXML.
         If System.IO.File.Exists(txtAdminlocation.Text) Then
             txtAdminlocation.Tag = txtAdminlocation.Text
             ToolTip1.SetToolTip(txtAdminlocation, txtAdminlocation.Text)
             UpdateAdminXML(txtAdminlocation.Text)
         Else
-            Dim s As String
-            s = langStr(2310)
             ' No puts focus back in the box so the path can be corrected. Yes drops the typed
             ' path.
-            If MsgBoxResult.No = MsgBox(s, MsgBoxStyle.YesNo, langStr(1908)) Then
+            If MsgBoxResult.No = MsgBox(langStr(2310), MsgBoxStyle.YesNo, langStr(1908)) Then
                 txtAdminlocation.Focus()
             Else
                 ' The per-user default from SetAdminlocationTextOnModelsPage is passed to

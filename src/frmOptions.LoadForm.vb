@@ -652,8 +652,7 @@ Partial Public Class frmOptions
 
             '----------enable option for zero height------------
             'enable modeling with housing height
-            Dim b As Boolean = clsOptions.Instance.ZeroHeightComponents
-            If b = False Then
+            If clsOptions.Instance.ZeroHeightComponents = False Then
                 cboZeroHeight.SelectedIndex = 0
             Else
                 cboZeroHeight.SelectedIndex = 1
