@@ -292,7 +292,7 @@ Partial Public Class frmOptions
     End Sub
 
     Private Sub LoadIDFExportData()
-        Dim txt(2), units(8), sOptionsLoc(1), txt2(1), txt3(2), txt7(4) As String
+        Dim txt(2), decimalPlaces(8), sOptionsLoc(1), txt2(1), txt3(2), txt7(4) As String
         Try
             'Set IDF Units for Export Box you can then set the IDF and PADS units independantly
             txt(0) = clsLanguage.langStr(1244) 'mm
@@ -300,15 +300,15 @@ Partial Public Class frmOptions
             txt(2) = clsLanguage.langStr(1151) 'mils
 
             'Adds the decimal places to the drop down
-            units(0) = "0"
-            units(1) = "0.0"
-            units(2) = "0.00"
-            units(3) = "0.000"
-            units(4) = "0.0000"
-            units(5) = "0.00000"
-            units(6) = "0.000000"
-            units(7) = "0.0000000"
-            units(8) = "0.00000000"
+            decimalPlaces(0) = "0"
+            decimalPlaces(1) = "0.0"
+            decimalPlaces(2) = "0.00"
+            decimalPlaces(3) = "0.000"
+            decimalPlaces(4) = "0.0000"
+            decimalPlaces(5) = "0.00000"
+            decimalPlaces(6) = "0.000000"
+            decimalPlaces(7) = "0.0000000"
+            decimalPlaces(8) = "0.00000000"
 
             'Default Hole Owner and Default hole type
             txt3(0) = clsLanguage.langStr(1030) 'Mechanical
@@ -332,7 +332,7 @@ Partial Public Class frmOptions
 
             'When you put the setting values in make sure you match up the index with the option values at the top of the code within OptionDef
             cboExportPrec.Items.Clear()
-            cboExportPrec.Items.AddRange(units)
+            cboExportPrec.Items.AddRange(decimalPlaces)
 
             cboExportDelimiter.Items.Clear()
             cboExportDelimiter.Items.AddRange(sOptionsLoc)

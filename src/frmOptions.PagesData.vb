@@ -26,10 +26,10 @@ Partial Public Class frmOptions
    ''' The Models tab contains: orientation of the board bottom, part naming methods, model tree prefix,order & delimiter, and user invalid characters.
    ''' </remarks>
    Private Sub LoadModelsData()
-      Dim iPrim(1) As String
-      Dim iSort(2) As String
-      Dim iName(3) As String
-      Dim iSecond(3) As String
+      Dim sPrimaryNames(1) As String
+      Dim sSortOrders(2) As String
+      Dim sDelimiters(3) As String
+      Dim sSecondaryNames(3) As String
       Dim MatchItem As String
       Dim i As Integer
 
@@ -48,12 +48,12 @@ Partial Public Class frmOptions
 
          ' The order of entries in these arrays is the stored option value, because SaveModelsData
          ' writes the selected position. Reordering entries changes what existing settings mean.
-         iPrim(0) = langStr(383) : iPrim(1) = langStr(382)
-         iSort(0) = langStr(1654) : iSort(1) = langStr(954) : iSort(2) = langStr(955)
+         sPrimaryNames(0) = langStr(383) : sPrimaryNames(1) = langStr(382)
+         sSortOrders(0) = langStr(1654) : sSortOrders(1) = langStr(954) : sSortOrders(2) = langStr(955)
          ' The first two delimiters are literal characters and are not translated. Positions 2 and
          ' 3 come from the language table.
-         iName(0) = "_" : iName(1) = "-" : iName(2) = langStr(1007) : iName(3) = langStr(1008)
-         iSecond(0) = langStr(389) : iSecond(1) = langStr(390) : iSecond(2) = langStr(383) : iSecond(3) = langStr(382)
+         sDelimiters(0) = "_" : sDelimiters(1) = "-" : sDelimiters(2) = langStr(1007) : sDelimiters(3) = langStr(1008)
+         sSecondaryNames(0) = langStr(389) : sSecondaryNames(1) = langStr(390) : sSecondaryNames(2) = langStr(383) : sSecondaryNames(3) = langStr(382)
 
 
          cboOrientation.Items.AddRange(New String() {langStr(334), langStr(335), langStr(336)})
@@ -70,10 +70,10 @@ Partial Public Class frmOptions
 
          '===========================================================================================
 
-         cboPrimaryName.Items.AddRange(iPrim)
-         cboTreeSortOrder.Items.AddRange(iSort)
-         cboNameDelimiter.Items.AddRange(iName)
-         cboSecondaryName.Items.AddRange(iSecond)
+         cboPrimaryName.Items.AddRange(sPrimaryNames)
+         cboTreeSortOrder.Items.AddRange(sSortOrders)
+         cboNameDelimiter.Items.AddRange(sDelimiters)
+         cboSecondaryName.Items.AddRange(sSecondaryNames)
 
          If cboSecondaryName.SelectedIndex = 0 Then
             DisplaySecondaryName(False)
