@@ -386,7 +386,7 @@ Partial Public Class frmOptions
             ' LinearPrecision is the number of decimal places and doubles as the index. For
             ' example, 3 selects "0.000". Values outside 0–8 throw, and the Catch skips the two
             ' lines after this one.
-            cboExportPrec.SelectedIndex = CInt(clsOptions.Instance.LinearPrecision)
+            cboExportPrec.SelectedIndex = clsOptions.Instance.LinearPrecision
             ' ExportDelimiter and BlankFilename are used as indexes directly. 0 means period
             ' decimals or no filename, and 1 means comma decimals or export filename.
             cboExportDelimiter.SelectedIndex = clsOptions.Instance.ExportDelimiter

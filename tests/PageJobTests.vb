@@ -3,7 +3,7 @@ Imports swCADFunc
 Imports cwLanguage.clsLanguage
 
 ''' <summary>The jobs J12-J21 of the dialog, each through frmOptions as the example opens it.</summary>
-Public Class JobTestsB
+Public Class PageJobTests
 
     ''' <summary>Raises a control's protected On* event method, as the user's action would.</summary>
     Private Shared Sub Raise(ByVal c As Control, ByVal method As String, Optional ByVal e As EventArgs = Nothing)

@@ -4,7 +4,7 @@ Imports swCADFunc
 Imports DevComponents.DotNetBar
 
 ''' <summary>Job tests J2, J3 and J5 to J11, each through frmOptions as the example opens it.</summary>
-Public Class JobTestsA
+Public Class ButtonJobTests
 
     ''' <summary>Drops down <paramref name="menu"/> and chooses <paramref name="item"/> in it.</summary>
     Private Shared Sub Choose(ByVal menu As ButtonX, ByVal item As BaseItem)
